@@ -46,8 +46,9 @@ Public Class JobTests
     <Fact>
     Public Sub ConnectWritesThePhonebookAndDials()
         Using form As Form1 = Connected("vpn.example.org", "dom\""ann"" x", "se cret\")
-            Assert.Contains("[VPN]" & vbNewLine, File.ReadAllText(Path.Combine(Folder, "connection.pbk")))
-            Assert.EndsWith(vbNewLine & "PhoneNumber=vpn.example.org", File.ReadAllText(Path.Combine(Folder, "connection.pbk")))
+            Dim phonebook As String = File.ReadAllText(Path.Combine(Folder, "connection.pbk"))
+            Assert.Contains("[VPN]" & vbNewLine, phonebook)
+            Assert.EndsWith(vbNewLine & "PhoneNumber=vpn.example.org", phonebook)
             Assert.Equal({"VPN", "vpn.example.org", "dom\""ann"" x"}, File.ReadAllLines(Record))
             Assert.False(form.cnct.Enabled)
             Assert.True(form.dcnct.Enabled)
