@@ -13,11 +13,14 @@ Public Class Form1
         customProcess.StartInfo.Arguments = QuoteArgument("VPN") & " " & QuoteArgument(usrname.Text) & " " & QuoteArgument(pswrd.Text) & " /phonebook:" & QuoteArgument(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\vpnconnector\connection.pbk")
         customProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         customProcess.Start()
-        ' Blocks the UI thread until rasdial exits, so the buttons swap only afterwards.
+        ' Blocks the UI thread until rasdial exits, so the buttons swap only afterwards, and only if it connected.
         customProcess.WaitForExit()
 
-        cnct.Enabled = False
-        dcnct.Enabled = True
+        If customProcess.ExitCode = 0 Then
+            cnct.Enabled = False
+            dcnct.Enabled = True
+        End If
+        customProcess.Dispose()
     End Sub
 
     ''' <summary>
@@ -39,6 +42,7 @@ Public Class Form1
         customProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         customProcess.Start()
         customProcess.WaitForExit()
+        customProcess.Dispose()
         cnct.Enabled = True
         dcnct.Enabled = False
 

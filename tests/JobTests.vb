@@ -53,6 +53,11 @@ Public Class JobTests
             Assert.False(form.cnct.Enabled)
             Assert.True(form.dcnct.Enabled)
         End Using
+        ' With no host rasdial fails, and the window stays ready to connect.
+        Using form As Form1 = Connected("", "ann", "secret")
+            Assert.True(form.cnct.Enabled)
+            Assert.False(form.dcnct.Enabled)
+        End Using
     End Sub
 
     <Fact>
