@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 
 Public Class Form1
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cnct.Click
+    Private Sub cnct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cnct.Click
         If Not Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\vpnconnector") Then
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\vpnconnector")
         End If
