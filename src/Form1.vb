@@ -32,7 +32,7 @@ Public Class Form1
         ' Trailing backslashes are doubled so they do not escape the closing quote, so dir\
         ' becomes "dir\\".
         escaped = Regex.Replace(escaped, "(\\+)$", "$1$1")
-        Return Chr(34) & escaped & Chr(34)
+        Return ControlChars.Quote & escaped & ControlChars.Quote
     End Function
 
     Private Sub dcnct_Click(sender As Object, e As EventArgs) Handles dcnct.Click
